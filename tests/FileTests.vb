@@ -1,0 +1,54 @@
+Imports System.IO
+Imports System.Windows.Forms
+Imports Xunit
+
+Public Class FileTests
+    Inherits TerminalTest
+
+    <Fact>
+    Public Sub TagsAreReadAtStartSavedToTagsTxtAndUnsavedChangesAreAskedAbout()
+        File.WriteAllLines(Path.Combine(Folder, "Tags.txt"), {" K1ABC "})
+        StartTerminal()
+        Assert.Equal("K1ABC", Ui.Run(Function() Screen.sTagArray(0)))
+
+        Dim oTags As Tags = Nothing
+        Ui.Post(Sub() Screen.TagsToolStripMenuItem.PerformClick())
+        Ui.Answer("Tags", Sub(f)
+                              oTags = CType(f, Tags)
+                              Assert.Equal("K1ABC", oTags.tbTag1.Text)
+                              oTags.tbTag20.Text = " MA "
+                              oTags.Button1.PerformClick()
+                              oTags.tbTag2.Text = "unsaved"
+                          End Sub)
+        Ui.Post(Sub() oTags.Button2.PerformClick())
+        Assert.Equal("Would you like to save your changes?", Ui.AnswerMessage("Cancel"))
+        Ui.Post(Sub() oTags.Button2.PerformClick())
+        Ui.AnswerMessage("No")
+        Assert.True(Ui.WaitFor(Function() Not Application.OpenForms.OfType(Of Tags).Any))
+
+        Dim sLines() As String = File.ReadAllLines(Path.Combine(Folder, "Tags.txt"))
+        Assert.Equal(20, sLines.Length)
+        Assert.Equal({"K1ABC", "", "MA"}, {sLines(0), sLines(1), sLines(19)})
+        Assert.Equal("MA", Ui.Run(Function() Screen.sTagArray(19)))
+    End Sub
+
+    <Fact>
+    Public Sub DebugFileLogsInitiateCommandsRepliesAndTerminate()
+        StartTerminal()
+
+        Ui.Run(Sub() Screen.CreateDebugFileToolStripMenuItem.PerformClick())
+        Dim iPolls As Integer = Radio.Lines.Where(Function(l) l = "<< TB;").Count
+        Assert.True(Radio.WaitForLine(Function(l) Radio.Lines.Where(Function(x) x = "<< TB;").Count >= iPolls + 2))
+        Threading.Thread.Sleep(300)
+        Ui.Run(Sub() Screen.CreateDebugFileToolStripMenuItem.PerformClick())
+
+        Dim sFiles() As String = Directory.GetFiles(Folder, "Debug*.txt")
+        Assert.Single(sFiles)
+        Dim sLines() As String = File.ReadAllLines(sFiles(0))
+        Assert.EndsWith(" Initiate", sLines.First)
+        Assert.Contains(sLines, Function(l) l.EndsWith(" >> IF;FB;DT;BN;TB;"))
+        Assert.Contains(sLines, Function(l) l.Contains(" << ") AndAlso l.Contains("FB00007045000;"))
+        Assert.EndsWith(" Terminate", sLines.Last)
+        Assert.False(Ui.Run(Function() Screen.CreateDebugFileToolStripMenuItem.Checked))
+    End Sub
+End Class

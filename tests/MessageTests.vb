@@ -1,0 +1,90 @@
+Imports System.Drawing
+Imports System.IO
+Imports System.Text
+Imports System.Threading
+Imports Xunit
+
+Public Class MessageTests
+    Inherits TerminalTest
+
+    Private Function ColorAt(ByVal iPosition As Integer) As Color
+        Return Ui.Run(Function()
+                          Screen.rtbDecode.Select(iPosition, 1)
+                          Return Screen.rtbDecode.SelectionColor
+                      End Function)
+    End Function
+
+    <Fact>
+    Public Sub HeardTextIsAppendedInBlack()
+        StartTerminal()
+
+        Radio.Hear("CQ DE W1AW")
+
+        Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE W1AW "), Decode)
+        Assert.Equal(Color.Black.ToArgb, ColorAt(3).ToArgb)
+    End Sub
+
+    <Fact>
+    Public Sub TextBoxMessageGoesOutInKyPiecesAndHeardTextWaits()
+        StartTerminal()
+
+        Ui.Run(Sub()
+                   Screen.TextBox1.Text = "CQ CQ DE K1ABC; K"
+                   Screen.btnSend.PerformClick()
+               End Sub)
+        Radio.Hear("W1AW")
+
+        Assert.True(Radio.WaitForLine(Function(l) l = "<< KY CQ CQ DE ;"))
+        Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text.EndsWith("W1AW ")), Decode)
+        Assert.Equal("CQ CQ DE K1ABC: K" & Chr(4), Radio.Keyed)
+        Assert.Equal("CQ CQ DE K1ABC: KW1AW ", Decode)
+        Assert.Equal(Color.Green.ToArgb, ColorAt(15).ToArgb)
+        Assert.Equal(Color.Black.ToArgb, ColorAt(18).ToArgb)
+        Assert.Equal("", Ui.Run(Function() Screen.TextBox1.Text))
+    End Sub
+
+    <Fact>
+    Public Sub CwOptionLeavesOutTheEndOfMessage()
+        StartTerminal()
+
+        Ui.Run(Sub()
+                   Screen.CWToolStripMenuItem.PerformClick()
+                   Screen.TextBox1.Text = "TEST"
+                   Screen.btnSend.PerformClick()
+               End Sub)
+
+        Assert.True(Radio.WaitForLine(Function(l) l.StartsWith("<< KY ")))
+        Assert.Equal("TEST", Radio.Keyed)
+        Assert.True(Ui.Run(Function() Screen.CWToolStripMenuItem.Checked))
+    End Sub
+
+    <Fact>
+    Public Sub ReplyCutBetweenTwoReadsIsHandledOnceWhole()
+        ' The test is the radio here: it writes the pieces of one TB reply itself.
+        Dim sPort As String = Path.Combine(Folder, "line")
+        Dim oSocat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & sPort & " pty,raw,echo=0,link=" & sPort & "-radio")
+        Try
+            Assert.True(Ui.WaitFor(Function() File.Exists(sPort) AndAlso File.Exists(sPort & "-radio")))
+            Ui.Post(Sub() Global.Terminal.My.MyProject.Forms.TerminalScreen.Show())
+            Ui.Answer("PortSelection", Sub(f)
+                                           CType(f, PortSelection).ComboBox1.Text = sPort
+                                           CType(f, PortSelection).ComboBox2.SelectedItem = "38400"
+                                           CType(f, PortSelection).Button1.PerformClick()
+                                       End Sub)
+            Screen = Ui.Run(Function() Global.Terminal.My.MyProject.Forms.TerminalScreen)
+
+            Using oRadio As New FileStream(sPort & "-radio", FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1)
+                For Each sPiece As String In {"TB005HEL", "LO;TB00", "5 W1AW;"}
+                    Dim bBytes() As Byte = Encoding.ASCII.GetBytes(sPiece)
+                    oRadio.Write(bBytes, 0, bBytes.Length)
+                    oRadio.Flush()
+                    Thread.Sleep(400)
+                Next
+            End Using
+
+            Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "HELLO W1AW", 3), Decode)
+        Finally
+            oSocat.Kill()
+        End Try
+    End Sub
+End Class

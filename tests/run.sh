@@ -1,0 +1,11 @@
+#!/usr/bin/env bash
+# Builds the program, the KX3 stand-in and the tests, then runs the tests under Xvfb with Mono.
+set -euo pipefail
+cd "$(dirname "$0")/.."
+dotnet build tests/Terminal.Tests.vbproj -nologo -v quiet
+packages=$(dotnet nuget locals global-packages --list | sed 's/^global-packages: //')
+export MONO_IOMAP=all
+xvfb-run -a -s "-screen 0 1024x768x24" \
+  mono "$packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe" \
+  tests/bin/Debug/net48/Terminal.Tests.dll -parallel none -noshadow -appdomains denied "$@" |
+  awk '{ print } /Total: [0-9]+, Errors:/ { gsub(",", ""); printf "%d passed, %d failed\n", $3 - $5 - $7 - $9, $5 + $7 }' 
