@@ -51,4 +51,26 @@ Public Class FileTests
         Assert.EndsWith(" Terminate", sLines.Last)
         Assert.False(Ui.Run(Function() Screen.CreateDebugFileToolStripMenuItem.Checked))
     End Sub
+
+    <Fact>
+    Public Sub MacroButtonSendsItsTextWithTagsFilledInThroughSend()
+        File.WriteAllLines(Path.Combine(Folder, "Tags.txt"), {"K1ABC"})
+        Dim sMacroFile As String = Path.Combine(Folder, "macros.txt")
+        File.WriteAllLines(sMacroFile, {"CQ|CQ DE <TAG1> K", "", "73|73 TU"})
+        StartTerminal()
+
+        Ui.Post(Sub() Screen.MacrosToolStripMenuItem.PerformClick())
+        Ui.AnswerFileDialog(sMacroFile)
+        Dim sCaptions() As String = Nothing
+        Ui.Answer("Macros", Sub(f)
+                                Dim oButtons As List(Of Button) = CType(f, Macros).FlowLayoutPanel1.Controls.OfType(Of Button).ToList
+                                sCaptions = oButtons.Select(Function(b) b.Text).ToArray
+                                oButtons(0).PerformClick()
+                            End Sub)
+
+        Assert.Equal({"CQ", "73"}, sCaptions)
+        Assert.True(Ui.WaitFor(Function() Radio.Keyed = "CQ DE K1ABC K" & Chr(4)), Radio.Keyed)
+        Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE K1ABC K"), Decode)
+        Ui.Run(Sub() Application.OpenForms.OfType(Of Macros).Single.Close())
+    End Sub
 End Class
