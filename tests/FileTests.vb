@@ -73,4 +73,46 @@ Public Class FileTests
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE K1ABC K"), Decode)
         Ui.Run(Sub() Application.OpenForms.OfType(Of Macros).Single.Close())
     End Sub
+
+    <Fact>
+    Public Sub TestFilePlaysIntoTheDecodeWindowUntilUncheckedAndAMissingOneGetsAMessage()
+        StartTerminal()
+        Ui.Post(Sub() Screen.UseTestFileToolStripMenuItem.PerformClick())
+        Assert.Equal("Test data file " & Folder & "\radiodata.txt doesn't exist", Ui.AnswerMessage())
+        Assert.False(Ui.Run(Function() Screen.UseTestFileToolStripMenuItem.Checked))
+
+        Dim sShipped As String = File.ReadAllText(Path.Combine(Kx3.Root, "src", "bin", "Debug", "net48", "radiodata.txt"))
+        File.WriteAllText(Path.Combine(Folder, "radiodata.txt"), sShipped)
+        Ui.Run(Sub() Screen.UseTestFileToolStripMenuItem.PerformClick())
+        Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.TextLength >= 8))
+        Ui.Run(Sub() Screen.UseTestFileToolStripMenuItem.PerformClick())
+
+        Dim sPlayed As String = Decode()
+        Assert.StartsWith(sPlayed, sShipped)
+        Threading.Thread.Sleep(1200)
+        Assert.Equal(sPlayed, Decode)
+    End Sub
+
+    <Theory>
+    <InlineData(Keys.None)>
+    <InlineData(Keys.Escape)>
+    Public Sub FileExitOrEscClosesTheWindowAndItsDebugAndAdifFiles(ByVal eKey As Keys)
+        StartTerminal()
+        Ui.Run(Sub() Screen.CreateDebugFileToolStripMenuItem.PerformClick())
+        Dim sAdifFile As String = Path.Combine(Folder, "log.ADI")
+        Ui.Post(Sub() Screen.CreateADIFToolStripMenuItem.PerformClick())
+        Ui.AnswerFileDialog(sAdifFile)
+        Assert.True(Ui.WaitFor(Function() Screen.CreateADIFToolStripMenuItem.Checked))
+        StopPolling()
+
+        If eKey = Keys.None Then
+            Ui.Run(Sub() Screen.ExitToolStripMenuItem.PerformClick())
+        Else
+            Ui.Run(Sub() GetType(Form).GetMethod("ProcessDialogKey", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(Screen, New Object() {eKey}))
+        End If
+
+        Assert.True(Ui.Run(Function() Screen.IsDisposed))
+        Assert.EndsWith(" Terminate", File.ReadAllLines(Directory.GetFiles(Folder, "Debug*.txt").Single).Last)
+        Assert.Equal("<EOH>", File.ReadAllLines(sAdifFile).Last)
+    End Sub
 End Class

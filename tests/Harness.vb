@@ -45,10 +45,19 @@ Public Module Ui
         Return CType(oInvoker.EndInvoke(oResult), T)
     End Function
 
-    ''' <summary>Starts an action that opens a modal window, without waiting for it.</summary>
+    ''' <summary>
+    ''' Starts an action that opens a modal window, without waiting for it. It starts from a timer, as
+    ''' from a user's click, so the window's own loop goes on taking the calls that answer it.
+    ''' </summary>
     Public Sub Post(ByVal oAction As Action)
-        Start()
-        oInvoker.BeginInvoke(oAction)
+        Run(Sub()
+                Dim oTimer As New Windows.Forms.Timer With {.Interval = 1}
+                AddHandler oTimer.Tick, Sub()
+                                            oTimer.Dispose()
+                                            oAction()
+                                        End Sub
+                oTimer.Start()
+            End Sub)
     End Sub
 
     Public Function WaitFor(ByVal oCondition As Func(Of Boolean), Optional ByVal iSeconds As Integer = 10) As Boolean
@@ -63,13 +72,13 @@ Public Module Ui
     End Function
 
     ''' <summary>
-    ''' Waits for a visible form whose type has the name given, then answers it on the UI thread. An
+    ''' Waits for a form whose type has the name given to be shown, past its Load, then answers it on the UI thread. An
     ''' answer that closes the form waits until it has gone, so the next answer finds the next form.
     ''' </summary>
     Public Sub Answer(ByVal sTypeName As String, ByVal oAnswer As Action(Of Form), Optional ByVal bCloses As Boolean = False)
         Dim oForm As Form = Nothing
         Assert.True(WaitFor(Function()
-                                oForm = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = sTypeName AndAlso f.Visible)
+                                oForm = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.GetType.Name = sTypeName AndAlso f.Visible AndAlso CBool(Field(f, "shown_raised")))
                                 Return oForm IsNot Nothing
                             End Function), sTypeName & " did not show")
         Run(Sub() oAnswer(oForm))
@@ -231,11 +240,15 @@ Public MustInherit Class TerminalTest
         Return Ui.Run(Function() Screen.rtbDecode.Text)
     End Function
 
+    ''' <summary>Stops the poll, so no reply is still being handled when the window closes.</summary>
+    Protected Sub StopPolling()
+        Ui.Run(Sub() Screen.Timer1.Enabled = False)
+        Thread.Sleep(400)
+    End Sub
+
     Public Overridable Sub Dispose() Implements IDisposable.Dispose
-        ' Polling stops first, so no reply is still being handled when the window closes.
-        If Screen IsNot Nothing Then
-            Ui.Run(Sub() Screen.Timer1.Enabled = False)
-            Thread.Sleep(400)
+        If Screen IsNot Nothing AndAlso Not Ui.Run(Function() Screen.IsDisposed) Then
+            StopPolling()
         End If
         Dim sStray As String = Ui.Run(Function() String.Join(", ", Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible AndAlso Not TypeOf f Is TerminalScreen).Select(Function(f) f.GetType.Name)))
         If Screen IsNot Nothing Then
