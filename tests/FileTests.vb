@@ -69,7 +69,7 @@ Public Class FileTests
                             End Sub)
 
         Assert.Equal({"CQ", "73"}, sCaptions)
-        Assert.True(Ui.WaitFor(Function() Radio.Keyed = "CQ DE K1ABC K" & Chr(4)), Radio.Keyed)
+        Assert.True(Ui.Poll(Function() Radio.Keyed = "CQ DE K1ABC K" & Chr(4), 10), Radio.Keyed)
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE K1ABC K"), Decode)
         Ui.Run(Sub() Application.OpenForms.OfType(Of Macros).Single.Close())
     End Sub

@@ -60,9 +60,14 @@ Public Module Ui
             End Sub)
     End Sub
 
+    ''' <summary>Waits for a condition read on the UI thread.</summary>
     Public Function WaitFor(ByVal oCondition As Func(Of Boolean), Optional ByVal iSeconds As Integer = 10) As Boolean
+        Return Poll(Function() Run(oCondition), iSeconds)
+    End Function
+
+    Public Function Poll(ByVal oCondition As Func(Of Boolean), ByVal iSeconds As Integer) As Boolean
         Dim dEnd As DateTime = Now.AddSeconds(iSeconds)
-        Do Until Run(oCondition)
+        Do Until oCondition()
             If Now > dEnd Then
                 Return False
             End If
@@ -191,14 +196,7 @@ Public Class Kx3
     End Function
 
     Public Function WaitForLine(ByVal oMatch As Func(Of String, Boolean), Optional ByVal iSeconds As Integer = 10) As Boolean
-        Dim dEnd As DateTime = Now.AddSeconds(iSeconds)
-        Do Until Lines.Any(oMatch)
-            If Now > dEnd Then
-                Return False
-            End If
-            Thread.Sleep(50)
-        Loop
-        Return True
+        Return Ui.Poll(Function() Lines.Any(oMatch), iSeconds)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -225,15 +223,19 @@ Public MustInherit Class TerminalTest
 
     Protected Sub StartTerminal(ParamArray sRadioSettings() As String)
         Radio = New Kx3(sRadioSettings)
+        OpenTerminal(Radio.Port)
+        Assert.True(Radio.WaitForLine(Function(l) l = "<< TB;"), "the terminal did not poll the radio")
+    End Sub
+
+    Protected Sub OpenTerminal(ByVal sPort As String)
         Ui.Post(Sub() Global.Terminal.My.MyProject.Forms.TerminalScreen.Show())
         Ui.Answer("PortSelection", Sub(f)
                                        Dim oPorts As PortSelection = CType(f, PortSelection)
-                                       oPorts.ComboBox1.Text = Radio.Port
+                                       oPorts.ComboBox1.Text = sPort
                                        oPorts.ComboBox2.SelectedItem = "38400"
                                        oPorts.Button1.PerformClick()
                                    End Sub, True)
         Screen = Ui.Run(Function() Global.Terminal.My.MyProject.Forms.TerminalScreen)
-        Assert.True(Radio.WaitForLine(Function(l) l = "<< TB;"), "the terminal did not poll the radio")
     End Sub
 
     Protected Function Decode() As String

@@ -64,14 +64,8 @@ Public Class MessageTests
         Dim sPort As String = Path.Combine(Folder, "line")
         Dim oSocat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & sPort & " pty,raw,echo=0,link=" & sPort & "-radio")
         Try
-            Assert.True(Ui.WaitFor(Function() File.Exists(sPort) AndAlso File.Exists(sPort & "-radio")))
-            Ui.Post(Sub() Global.Terminal.My.MyProject.Forms.TerminalScreen.Show())
-            Ui.Answer("PortSelection", Sub(f)
-                                           CType(f, PortSelection).ComboBox1.Text = sPort
-                                           CType(f, PortSelection).ComboBox2.SelectedItem = "38400"
-                                           CType(f, PortSelection).Button1.PerformClick()
-                                       End Sub)
-            Screen = Ui.Run(Function() Global.Terminal.My.MyProject.Forms.TerminalScreen)
+            Assert.True(Ui.Poll(Function() File.Exists(sPort) AndAlso File.Exists(sPort & "-radio"), 10))
+            OpenTerminal(sPort)
 
             Using oRadio As New FileStream(sPort & "-radio", FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1)
                 For Each sPiece As String In {"TB005HEL", "LO;TB00", "5 W1AW;"}
