@@ -29,17 +29,17 @@ Public Class MessageTests
         StartTerminal()
 
         Ui.Run(Sub()
-                   Screen.TextBox1.Text = "CQ CQ DE K1ABC; K"
+                   Screen.TextBox1.Text = "CQ CQ CQ DE K1ABC K1ABC K1ABC; K"
                    Screen.btnSend.PerformClick()
                End Sub)
         Radio.Hear("W1AW")
 
-        Assert.True(Radio.WaitForLine(Function(l) l = "<< KY CQ CQ DE ;"))
+        Assert.True(Radio.WaitForLine(Function(l) l = "<< KY CQ CQ CQ ;"))
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text.EndsWith("W1AW ")), Decode)
-        Assert.Equal("CQ CQ DE K1ABC: K" & Chr(4), Radio.Keyed)
-        Assert.Equal("CQ CQ DE K1ABC: KW1AW ", Decode)
-        Assert.Equal(Color.Green.ToArgb, ColorAt(15).ToArgb)
-        Assert.Equal(Color.Black.ToArgb, ColorAt(18).ToArgb)
+        Assert.Equal("CQ CQ CQ DE K1ABC K1ABC K1ABC: K" & Chr(4), Radio.Keyed)
+        Assert.Equal("CQ CQ CQ DE K1ABC K1ABC K1ABC: KW1AW ", Decode)
+        Assert.Equal(Color.Green.ToArgb, ColorAt(30).ToArgb)
+        Assert.Equal(Color.Black.ToArgb, ColorAt(33).ToArgb)
         Assert.Equal("", Ui.Run(Function() Screen.TextBox1.Text))
     End Sub
 

@@ -40,6 +40,7 @@ Public Class RadioControlTests
         Assert.True(Ui.WaitFor(Function() Screen.btnScan.Text = ""), "the button does not blink")
         Assert.True(Radio.WaitForLine(Function(l) Radio.Lines.Where(Function(x) x = "<< UP8;").Count >= 3))
         Ui.Run(Sub() Ui.MouseDown(Screen.btnScan, MouseButtons.Right))
+        Threading.Thread.Sleep(300)
         Dim iUp As Integer = Radio.Lines.Where(Function(l) l = "<< UP8;").Count
         Assert.Equal("Scan", Ui.Run(Function() Screen.btnScan.Text))
         Assert.True(Ui.WaitFor(Function() Screen.tbVFO_A.Text = (7.04D + iUp / 10000D).ToString))
@@ -47,6 +48,7 @@ Public Class RadioControlTests
         Ui.Run(Sub() Ui.MouseDown(Screen.btnScan, MouseButtons.Right))
         Assert.True(Radio.WaitForLine(Function(l) l = "<< DN8;"))
         Ui.Run(Sub() Ui.MouseDown(Screen.btnScan, MouseButtons.Left))
+        Threading.Thread.Sleep(300)
         Dim iSteps As Integer = Radio.Lines.Where(Function(l) l = "<< UP8;" Or l = "<< DN8;").Count
         Threading.Thread.Sleep(600)
         Assert.Equal(iSteps, Radio.Lines.Where(Function(l) l = "<< UP8;" Or l = "<< DN8;").Count)

@@ -1,1 +1,0 @@
-<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
