@@ -242,9 +242,17 @@ Public MustInherit Class TerminalTest
         Return Ui.Run(Function() Screen.rtbDecode.Text)
     End Function
 
-    ''' <summary>Stops the poll, so no reply is still being handled when the window closes.</summary>
+    ''' <summary>
+    ''' Stops the poll and waits until the radio has gone quiet, so no reply is still being handled
+    ''' when the window closes.
+    ''' </summary>
     Protected Sub StopPolling()
         Ui.Run(Sub() Screen.Timer1.Enabled = False)
+        Dim iHeard As Integer = -1
+        Do Until Radio Is Nothing OrElse Radio.Lines.Count = iHeard
+            iHeard = Radio.Lines.Count
+            Thread.Sleep(500)
+        Loop
         Thread.Sleep(400)
     End Sub
 
