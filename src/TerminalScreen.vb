@@ -688,7 +688,8 @@ Public Class TerminalScreen
 
     ''' <summary>
     ''' The colour is set on an empty selection at the end, so it applies only to the appended text.
-    ''' Focus then returns to the message box for typing.
+    ''' On the window's own thread (Send, a macro, the test file) focus then returns to the message box
+    ''' for typing; a call from the serial thread leaves the focus where the user has it.
     ''' </summary>
     Private Sub AppendText(ByVal sText As String, ByVal cColor As Color)
         Try
@@ -697,8 +698,10 @@ Public Class TerminalScreen
                 .SelectionLength = sText.Length
                 .SelectionColor = cColor
                 .AppendText(sText)
-                .Focus()
-                TextBox1.Focus()
+                If Not .InvokeRequired Then
+                    .Focus()
+                    TextBox1.Focus()
+                End If
             End With
         Catch ex As Exception
             MsgBox(Err.Description)

@@ -44,6 +44,22 @@ Public Class MessageTests
     End Sub
 
     <Fact>
+    Public Sub PollRepliesLeaveTheFocusWhereItIsAndSendReturnsItToTheMessageBox()
+        StartTerminal()
+        Ui.Run(Sub() Screen.tbCallsign.Focus())
+
+        Dim iPolls As Integer = Radio.Lines.Where(Function(l) l = "<< TB;").Count
+        Assert.True(Ui.Poll(Function() Radio.Lines.Where(Function(l) l = "<< TB;").Count >= iPolls + 3, 10))
+        Assert.True(Ui.Run(Function() Screen.tbCallsign.Focused))
+
+        Ui.Run(Sub()
+                   Screen.TextBox1.Text = "TEST"
+                   Screen.btnSend.PerformClick()
+               End Sub)
+        Assert.True(Ui.Run(Function() Screen.TextBox1.Focused))
+    End Sub
+
+    <Fact>
     Public Sub CwOptionLeavesOutTheEndOfMessage()
         StartTerminal()
 
