@@ -37,8 +37,7 @@ Public Class FileTests
         StartTerminal()
 
         Ui.Run(Sub() Screen.CreateDebugFileToolStripMenuItem.PerformClick())
-        Dim iPolls As Integer = Radio.Lines.Where(Function(l) l = "<< TB;").Count
-        Assert.True(Radio.WaitForLine(Function(l) Radio.Lines.Where(Function(x) x = "<< TB;").Count >= iPolls + 2))
+        Assert.True(Radio.WaitForPolls(2))
         Threading.Thread.Sleep(300)
         Ui.Run(Sub() Screen.CreateDebugFileToolStripMenuItem.PerformClick())
 

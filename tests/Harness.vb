@@ -96,7 +96,7 @@ Public Module Ui
     Public Function AnswerMessage(Optional ByVal sButton As String = "OK") As String
         Dim sText As String = ""
         Answer("MessageBoxForm", Sub(f)
-                                     sText = CStr(f.GetType.GetField("msgbox_text", NonPublic).GetValue(f))
+                                     sText = CStr(Field(f, "msgbox_text"))
                                      f.Controls.OfType(Of Button).First(Function(b) b.Text = sButton).PerformClick()
                                  End Sub, True)
         Return sText
@@ -105,7 +105,7 @@ Public Module Ui
     ''' <summary>Answers the next file dialog with a file name, as typed into its name box.</summary>
     Public Sub AnswerFileDialog(ByVal sFileName As String)
         Answer("DialogForm", Sub(f)
-                                 Dim oDialog As Object = f.GetType.GetField("owner", NonPublic).GetValue(f)
+                                 Dim oDialog As Object = Field(f, "owner")
                                  CType(Field(oDialog, "fileNameComboBox"), ComboBox).Text = sFileName
                                  CType(Field(oDialog, "openSaveButton"), Button).PerformClick()
                              End Sub, True)
@@ -197,6 +197,13 @@ Public Class Kx3
 
     Public Function WaitForLine(ByVal oMatch As Func(Of String, Boolean), Optional ByVal iSeconds As Integer = 10) As Boolean
         Return Ui.Poll(Function() Lines.Any(oMatch), iSeconds)
+    End Function
+
+    ''' <summary>Waits until the program has polled with TB iPolls more times than so far.</summary>
+    Public Function WaitForPolls(ByVal iPolls As Integer) As Boolean
+        Dim oPolls As Func(Of Integer) = Function() Lines.Where(Function(l) l = "<< TB;").Count
+        Dim iTarget As Integer = oPolls() + iPolls
+        Return Ui.Poll(Function() oPolls() >= iTarget, 10)
     End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose

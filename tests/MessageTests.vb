@@ -47,9 +47,7 @@ Public Class MessageTests
     Public Sub PollRepliesLeaveTheFocusWhereItIsAndSendReturnsItToTheMessageBox()
         StartTerminal()
         Ui.Run(Sub() Screen.tbCallsign.Focus())
-
-        Dim iPolls As Integer = Radio.Lines.Where(Function(l) l = "<< TB;").Count
-        Assert.True(Ui.Poll(Function() Radio.Lines.Where(Function(l) l = "<< TB;").Count >= iPolls + 3, 10))
+        Assert.True(Radio.WaitForPolls(3))
         Assert.True(Ui.Run(Function() Screen.tbCallsign.Focused))
 
         Ui.Run(Sub()
