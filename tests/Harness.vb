@@ -251,7 +251,7 @@ Public MustInherit Class TerminalTest
 
     ''' <summary>
     ''' Stops the poll and waits until the radio has gone quiet, so no reply is still being handled
-    ''' when the window closes.
+    ''' when the window closes or while a test selects in the decode window.
     ''' </summary>
     Protected Sub StopPolling()
         Ui.Run(Sub() Screen.Timer1.Enabled = False)

@@ -77,6 +77,7 @@ Public Class LogTests
         StartTerminal()
         Radio.Hear("CQ DE W1AW K")
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE W1AW K "), Decode)
+        StopPolling()
 
         For Each sAnswer As String In {"Yes", "No"}
             Dim iStart As Integer = If(sAnswer = "Yes", 6, 0)

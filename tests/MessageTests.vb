@@ -7,6 +7,7 @@ Imports Xunit
 Public Class MessageTests
     Inherits TerminalTest
 
+    ''' <summary>Reads the colour by selecting, so the poll must be stopped: each TB reply moves the selection.</summary>
     Private Function ColorAt(ByVal iPosition As Integer) As Color
         Return Ui.Run(Function()
                           Screen.rtbDecode.Select(iPosition, 1)
@@ -21,6 +22,7 @@ Public Class MessageTests
         Radio.Hear("CQ DE W1AW")
 
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "CQ DE W1AW "), Decode)
+        StopPolling()
         Assert.Equal(Color.Black.ToArgb, ColorAt(3).ToArgb)
     End Sub
 
@@ -36,6 +38,7 @@ Public Class MessageTests
 
         Assert.True(Radio.WaitForLine(Function(l) l = "<< KY CQ CQ CQ ;"))
         Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text.EndsWith("W1AW ")), Decode)
+        StopPolling()
         Assert.Equal("CQ CQ CQ DE K1ABC K1ABC K1ABC: K" & Chr(4), Radio.Keyed)
         Assert.Equal("CQ CQ CQ DE K1ABC K1ABC K1ABC: KW1AW ", Decode)
         Assert.Equal(Color.Green.ToArgb, ColorAt(30).ToArgb)
