@@ -7,7 +7,7 @@ Public Class Tags
         Try
             If bDataChanged = True Then
                 ' Cancel keeps the window open. Yes saves first and No discards; either way it
-                ' then closes.
+                ' then closes, unless the save fails.
                 If CType(CheckForChangedData(), MsgBoxResult) = MsgBoxResult.Cancel Then
                     e.Cancel = True
                 End If
@@ -61,12 +61,11 @@ Public Class Tags
             If IO.File.Exists(IO.Directory.GetCurrentDirectory & "\Tags.txt") Then
                 IO.File.Delete(IO.Directory.GetCurrentDirectory & "\Tags.txt")
             End If
-            Dim LogFile As New IO.StreamWriter(IO.Directory.GetCurrentDirectory & "\Tags.txt")
-            For x As Integer = 0 To 19
-                LogFile.WriteLine(TerminalScreen.sTagArray(x))
-            Next x
-            LogFile.Close()
-            LogFile = Nothing
+            Using LogFile As New IO.StreamWriter(IO.Directory.GetCurrentDirectory & "\Tags.txt")
+                For x As Integer = 0 To 19
+                    LogFile.WriteLine(TerminalScreen.sTagArray(x))
+                Next x
+            End Using
             ' This stays True if writing fails, so closing still asks to save.
             bDataChanged = False
         Catch ex As Exception
@@ -85,6 +84,8 @@ Public Class Tags
 
             If strAnswer = "Yes" Then
                 SaveData()
+                ' A failed save leaves bDataChanged True, and the window stays open as for Cancel.
+                If bDataChanged Then answer = MsgBoxResult.Cancel
             ElseIf strAnswer = "No" Then
                 bDataChanged = False
             End If

@@ -241,11 +241,12 @@ Public Class TerminalScreen
                 Dim sCommand As String
 
                 ' A "$" in the third place makes the command three characters long, so it matches
-                ' none of the two-letter cases and falls to Case Else.
-                If s.Substring(2, 1) = "$" Then
+                ' none of the two-letter cases and falls to Case Else. So does a reply shorter than
+                ' two characters, such as the radio's "?" when it is busy.
+                If s.Length > 2 AndAlso s.Substring(2, 1) = "$" Then
                     sCommand = s.Substring(0, 3)
                 Else
-                    sCommand = s.Substring(0, 2)
+                    sCommand = s.Substring(0, Math.Min(s.Length, 2))
                 End If
 
                 Select Case sCommand
@@ -663,8 +664,6 @@ Public Class TerminalScreen
                     AppendText(sHoldDecode, System.Drawing.Color.Black)
                     sHoldDecode = ""
                 End If
-
-                TextBox1.Clear()
             Else
                 SendCommandToRadio("KY " & sMessage.Substring(iPosDataToSend, iTempToSend) & ";")
                 AppendText(sMessage.Substring(iPosDataToSend, iTempToSend), System.Drawing.Color.Green)
@@ -831,7 +830,7 @@ Public Class TerminalScreen
             Else
                 Dim oOpen As New SaveFileDialog
                 oOpen.Filter = "ADIF Files (*.ADI)|*.ADI|All Files (*.*)|*.*"
-                oOpen.DefaultExt = "ADIF Files (*.ADI)|*.ADI"
+                oOpen.DefaultExt = "ADI"
                 oOpen.InitialDirectory = System.IO.Directory.GetCurrentDirectory
                 oOpen.OverwritePrompt = False
 

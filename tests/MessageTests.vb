@@ -33,6 +33,9 @@ Public Class MessageTests
         Ui.Run(Sub()
                    Screen.TextBox1.Text = "CQ CQ CQ DE K1ABC K1ABC K1ABC; K"
                    Screen.btnSend.PerformClick()
+                   Assert.Equal("", Screen.TextBox1.Text)
+                   ' The next message, typed while this one is still going out.
+                   Screen.TextBox1.Text = "TU 73"
                End Sub)
         Radio.Hear("W1AW")
 
@@ -43,7 +46,7 @@ Public Class MessageTests
         Assert.Equal("CQ CQ CQ DE K1ABC K1ABC K1ABC: KW1AW ", Decode)
         Assert.Equal(Color.Green.ToArgb, ColorAt(30).ToArgb)
         Assert.Equal(Color.Black.ToArgb, ColorAt(33).ToArgb)
-        Assert.Equal("", Ui.Run(Function() Screen.TextBox1.Text))
+        Assert.Equal("TU 73", Ui.Run(Function() Screen.TextBox1.Text))
     End Sub
 
     <Fact>
@@ -77,7 +80,8 @@ Public Class MessageTests
 
     <Fact>
     Public Sub ReplyCutBetweenTwoReadsIsHandledOnceWhole()
-        ' The test is the radio here: it writes the pieces of one TB reply itself.
+        ' The test is the radio here: it writes the pieces of one TB reply itself, then the radio's
+        ' short busy reply ahead of another TB reply in one read.
         Dim sPort As String = Path.Combine(Folder, "line")
         Dim oSocat As Process = Process.Start("socat", "pty,raw,echo=0,link=" & sPort & " pty,raw,echo=0,link=" & sPort & "-radio")
         Try
@@ -85,7 +89,7 @@ Public Class MessageTests
             OpenTerminal(sPort)
 
             Using oRadio As New FileStream(sPort & "-radio", FileMode.Open, FileAccess.Write, FileShare.ReadWrite, 1)
-                For Each sPiece As String In {"TB005HEL", "LO;TB00", "5 W1AW;"}
+                For Each sPiece As String In {"TB005HEL", "LO;TB00", "5 W1AW;", "?;TB003 73;"}
                     Dim bBytes() As Byte = Encoding.ASCII.GetBytes(sPiece)
                     oRadio.Write(bBytes, 0, bBytes.Length)
                     oRadio.Flush()
@@ -93,7 +97,7 @@ Public Class MessageTests
                 Next
             End Using
 
-            Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "HELLO W1AW", 3), Decode)
+            Assert.True(Ui.WaitFor(Function() Screen.rtbDecode.Text = "HELLO W1AW 73", 3), Decode)
         Finally
             oSocat.Kill()
         End Try
