@@ -71,7 +71,7 @@ Partial Class TerminalScreen
         Me.DecreaseFontSizeToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.Timer3 = New System.Windows.Forms.Timer(Me.components)
         Me.tbRST = New System.Windows.Forms.TextBox()
-        Me.lbStatus = New System.Windows.Forms.Label()
+        Me.lbRST = New System.Windows.Forms.Label()
         Me.lbExchange = New System.Windows.Forms.Label()
         Me.tbExchange = New System.Windows.Forms.TextBox()
         Me.lbComment = New System.Windows.Forms.Label()
@@ -412,14 +412,14 @@ Partial Class TerminalScreen
         Me.tbRST.Size = New System.Drawing.Size(47, 20)
         Me.tbRST.TabIndex = 16
         '
-        'lbStatus
+        'lbRST
         '
-        Me.lbStatus.AutoSize = True
-        Me.lbStatus.Location = New System.Drawing.Point(12, 66)
-        Me.lbStatus.Name = "lbStatus"
-        Me.lbStatus.Size = New System.Drawing.Size(32, 13)
-        Me.lbStatus.TabIndex = 17
-        Me.lbStatus.Text = "RST:"
+        Me.lbRST.AutoSize = True
+        Me.lbRST.Location = New System.Drawing.Point(12, 66)
+        Me.lbRST.Name = "lbRST"
+        Me.lbRST.Size = New System.Drawing.Size(32, 13)
+        Me.lbRST.TabIndex = 17
+        Me.lbRST.Text = "RST:"
         '
         'lbExchange
         '
@@ -497,7 +497,7 @@ Partial Class TerminalScreen
         Me.Controls.Add(Me.lbComment)
         Me.Controls.Add(Me.tbExchange)
         Me.Controls.Add(Me.lbExchange)
-        Me.Controls.Add(Me.lbStatus)
+        Me.Controls.Add(Me.lbRST)
         Me.Controls.Add(Me.tbRST)
         Me.Controls.Add(Me.rtbDecode)
         Me.Controls.Add(Me.btnScan)
@@ -576,7 +576,7 @@ Partial Class TerminalScreen
     Friend WithEvents EnterFrequencyToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents CreateADIFToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents tbRST As System.Windows.Forms.TextBox
-    Friend WithEvents lbStatus As System.Windows.Forms.Label
+    Friend WithEvents lbRST As System.Windows.Forms.Label
     Friend WithEvents lbExchange As System.Windows.Forms.Label
     Friend WithEvents tbExchange As System.Windows.Forms.TextBox
     Friend WithEvents lbComment As System.Windows.Forms.Label

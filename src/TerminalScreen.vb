@@ -817,7 +817,7 @@ Public Class TerminalScreen
                 oADIFFile = Nothing
 
                 bLogContacts = False
-                lbStatus.Visible = False
+                lbRST.Visible = False
                 tbRST.Visible = False
                 lbExchange.Visible = False
                 tbExchange.Visible = False
@@ -865,7 +865,7 @@ Public Class TerminalScreen
                 ' The file is opened for appending. The header is written only for a new file, so
                 ' appending never adds a second header.
                 oADIFFile = New StreamWriter(sADIFFileName, True)
-                lbStatus.Visible = True
+                lbRST.Visible = True
                 tbRST.Visible = True
                 lbExchange.Visible = True
                 tbExchange.Visible = True
