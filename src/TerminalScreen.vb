@@ -191,7 +191,7 @@ Public Class TerminalScreen
     End Sub
 
 
-    Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click, ExitToolStripMenuItem.Click
+    Private Sub btnExit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnExit.Click, ExitToolStripMenuItem.Click
         Me.Close()
     End Sub
 
@@ -404,7 +404,7 @@ Public Class TerminalScreen
         End If
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
+    Private Sub btnSend_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSend.Click
         Try
             If Timer2.Enabled = True Then
                 Timer2.Enabled = False
@@ -462,7 +462,7 @@ Public Class TerminalScreen
         TextBox1.Clear()
     End Sub
 
-    Private Sub Button3_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnSerialNumber.MouseDown
+    Private Sub btnSerialNumber_MouseDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles btnSerialNumber.MouseDown
         Try
             ' Right-click stops at 0. Left-click at the 99999 maximum raises an exception that the
             ' catch reports.
@@ -625,7 +625,7 @@ Public Class TerminalScreen
         iTestFileLocation = iTestFileLocation + itemp
     End Sub
 
-    Private Sub tbDecode_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbDecode.DoubleClick
+    Private Sub rtbDecode_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbDecode.DoubleClick
         Dim sSubStr As String
 
         Dim oReply As MsgBoxResult
