@@ -61,9 +61,9 @@ Public Class Tags
             If IO.File.Exists(IO.Directory.GetCurrentDirectory & "\Tags.txt") Then
                 IO.File.Delete(IO.Directory.GetCurrentDirectory & "\Tags.txt")
             End If
-            Using LogFile As New IO.StreamWriter(IO.Directory.GetCurrentDirectory & "\Tags.txt")
+            Using oTagFile As New IO.StreamWriter(IO.Directory.GetCurrentDirectory & "\Tags.txt")
                 For x As Integer = 0 To 19
-                    LogFile.WriteLine(TerminalScreen.sTagArray(x))
+                    oTagFile.WriteLine(TerminalScreen.sTagArray(x))
                 Next x
             End Using
             ' This stays True if writing fails, so closing still asks to save.
@@ -80,7 +80,7 @@ Public Class Tags
         If bDataChanged Then
             answer = MsgBox("Would you like to save your changes?", MsgBoxStyle.YesNoCancel)
 
-            strAnswer = CType(answer, MsgBoxResult).ToString
+            strAnswer = answer.ToString
 
             If strAnswer = "Yes" Then
                 SaveData()

@@ -611,18 +611,18 @@ Public Class TerminalScreen
     End Sub
 
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        Dim itemp As Integer
+        Dim iChunkLength As Integer
         ' Rnd() is below 1, so the chunk is 1 to 6 characters, mostly 2 to 6, to imitate uneven
         ' arrival of decoded text.
-        itemp = CInt(Math.Ceiling(Rnd() * 5)) + 1
+        iChunkLength = CInt(Math.Ceiling(Rnd() * 5)) + 1
 
         ' When the next chunk would run past the data, reading starts again from the beginning.
-        If iTestFileLocation + itemp > sTestFileData.Length - 1 Then
+        If iTestFileLocation + iChunkLength > sTestFileData.Length - 1 Then
             iTestFileLocation = 0
         End If
 
-        AppendText(sTestFileData.Substring(iTestFileLocation, itemp), System.Drawing.Color.Black)
-        iTestFileLocation = iTestFileLocation + itemp
+        AppendText(sTestFileData.Substring(iTestFileLocation, iChunkLength), System.Drawing.Color.Black)
+        iTestFileLocation = iTestFileLocation + iChunkLength
     End Sub
 
     Private Sub rtbDecode_DoubleClick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rtbDecode.DoubleClick
@@ -790,8 +790,8 @@ Public Class TerminalScreen
             ' MHz is converted to Hz and padded to 11 digits. For example, 7.04 becomes 7040000
             ' and is sent as "FA00007040000;". Inputs above about 2147.48 MHz overflow Integer and
             ' end in the catch.
-            Dim itemp As Integer = (CDec(sReply) * 1000000)
-            Dim sfreq As String = Strings.Right("00000000000" & itemp, 11)
+            Dim iFrequency As Integer = (CDec(sReply) * 1000000)
+            Dim sfreq As String = Strings.Right("00000000000" & iFrequency, 11)
             SendCommandToRadio("FA" & sfreq & ";")
         Catch ex As Exception
             MsgBox(Err.Description)
